@@ -1,0 +1,22 @@
+' Stand-in for the larger program's sign-in and counter choice, which this page does not hold.
+' It signs in whoever asks: /SignIn.aspx?UserCode=..&CACounterCode=..&hoCode=.. puts the three values
+' into the session and sends the browser on to the refund page.
+Imports System.Web
+Imports System.Web.SessionState
+
+Public Class SignIn
+    Implements IHttpHandler, IRequiresSessionState
+
+    Public ReadOnly Property IsReusable As Boolean Implements IHttpHandler.IsReusable
+        Get
+            Return True
+        End Get
+    End Property
+
+    Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
+        For Each key As String In {"UserCode", "CACounterCode", "hoCode"}
+            context.Session(key) = context.Request.QueryString(key)
+        Next
+        context.Response.Redirect("~/Casualty/CAProcedureBillRefund.aspx")
+    End Sub
+End Class
