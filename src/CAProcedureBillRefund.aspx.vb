@@ -573,7 +573,7 @@ Public Class Casualty_CAProcedureBillRefund
                 Next
 
             End With
-            genfun.RunScript(Me, "$('input[id*=RptProcedReq_txtAmount]').attr('readonly','readonly');", False)
+            genfun.RunScript(Me, "$('input[id*=RptProcedReq_][id*=_txtAmount]').attr('readonly','readonly');", False)
             RptProcedReq.DataSource = Dtdetails
             RptProcedReq.DataBind()
             If Me.hidRfcCancel.Value = "C" Then
