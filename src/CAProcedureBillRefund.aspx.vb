@@ -270,7 +270,7 @@ Public Class Casualty_CAProcedureBillRefund
 
                 Me.RptProcedReq.DataBind()
             Else
-                RptProcedReq.DataSource = Nothing
+                RptProcedReq.DataSource = New DataTable
                 RptProcedReq.DataBind()
             End If
 
@@ -308,7 +308,7 @@ Public Class Casualty_CAProcedureBillRefund
     End Sub
     Protected Sub btnGetbillNo_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetbillNo.ServerClick
         GenerateBillNo()
-        RptProcedReq.DataSource = Nothing
+        RptProcedReq.DataSource = New DataTable
         RptProcedReq.DataBind()
     End Sub
 
@@ -494,7 +494,7 @@ Public Class Casualty_CAProcedureBillRefund
                 rptBills.DataSource = DtRefund
             Else
                 genfun.RunScript(Me, "ShowError('Warning','No data found');", False)
-                rptBills.DataSource = Nothing
+                rptBills.DataSource = New DataTable
             End If
             rptBills.DataBind()
         Catch ex As Exception
@@ -596,7 +596,7 @@ Public Class Casualty_CAProcedureBillRefund
             If objRefund.CA_RefundBillCancel(Me.hidRefundSlno.Value, "") = True Then
                 genfun.RunScript(Me, "ShowError('Info','Refund Cancelled ');", False)
             End If
-            rptBills.DataSource = Nothing
+            rptBills.DataSource = New DataTable
             rptBills.DataBind()
             btSave.Enabled = False
             btnDelete.Enabled = False
