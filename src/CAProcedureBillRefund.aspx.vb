@@ -334,7 +334,7 @@ Public Class Casualty_CAProcedureBillRefund
         dt_Refund = ObjProcRefund.CA_GetRefundBillMaster(Me.hidRefundSlno.Value)
         If IsFAParamOn = True Then
             If Not IsDBNull(dt_Refund.Rows(0)("RFD_DATE")) Then
-                Dim CuurDate As String = genfun.GetDateString(dt_Refund.Rows(0)("RPD_DATE"), "dd/MM/yyyy hh:mm:ss tt")
+                Dim CuurDate As String = genfun.GetDateString(dt_Refund.Rows(0)("RFD_DATE"), "dd/MM/yyyy hh:mm:ss tt")
                 genfun.ConvertToDate(CuurDate, DateAdmi, "dd/MM/yyyy hh:mm:ss tt")
                 If DateAdmi.Date <= DtPost Then
                     genfun.RunScript(Me, "ShowError('Warning','Cannot Delete Bill ,Already Posted into FA');", False)
@@ -469,8 +469,10 @@ Public Class Casualty_CAProcedureBillRefund
                 If Msg <> "" Then
                     Me.hidPrintBill.Value = Msg
                     ObjGenFun.RunScript(Me, "ShowError('Info','Data saved successfully');", False)
-                    ObjGenFun.RunScript(Me, " $('#divconfirmation').text('Bill #: " + Me.lblBillNo.InnerText + ". Do you want to print?'); ShowPrintDialog();", False)
+                    ObjGenFun.RunScript(Me, " $('#divconfirmation').text('Bill #: " + RefundNo + ". Do you want to print?'); ShowPrintDialog();", False)
                     ObjGenFun.RunScript(Me, "$('#CancellMsgdiv').hide();", False)
+                Else
+                    ObjGenFun.RunScript(Me, "ShowError('Error','Cannot save'); ", True)
                 End If
 
             Else
@@ -479,6 +481,7 @@ Public Class Casualty_CAProcedureBillRefund
 
         Catch ex As Exception
             ObjGenFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            ObjGenFun.RunScript(Me, "ShowError('Error','Cannot save'); ", True)
         End Try
     End Sub
 
@@ -595,6 +598,9 @@ Public Class Casualty_CAProcedureBillRefund
         Try
             If objRefund.CA_RefundBillCancel(Me.hidRefundSlno.Value, "") = True Then
                 genfun.RunScript(Me, "ShowError('Info','Refund Cancelled ');", False)
+            Else
+                genfun.RunScript(Me, "ShowError('Error','Cannot Cancel'); ", True)
+                Exit Sub
             End If
             rptBills.DataSource = New DataTable
             rptBills.DataBind()

@@ -172,6 +172,10 @@ Public Class PageTests
         Assert.Contains("ShowError('Error','Cannot Cancel')", Browser.Html)
         Browser.Press("btnDelete", "hidRefundSlno", bill.AddRefund(5, cancel:="C").ToString(), "hidRfcCancel", "C")
         Assert.Contains("ShowError('Error','Already Cancelled')", Browser.Html)
+        Dim cancelledElsewhere As Integer = bill.AddRefund(5, cancel:="C")
+        Browser.Press("btnDelete", "hidRefundSlno", cancelledElsewhere.ToString(), "hidRfcCancel", "N")
+        Assert.Contains("ShowError('Error','Cannot Cancel')", Browser.Html)
+        Assert.DoesNotContain("$('#CancellMsgdiv').show();", Browser.Html)
 
         Dim slno As Integer = bill.AddRefund(5)
         Try
@@ -180,6 +184,7 @@ Public Class PageTests
             Assert.Contains("ShowError('Warning','Cannot Delete Bill ,Already Posted into FA')", Browser.Html)
             Assert.Equal("N", TestBill.Run("SELECT rfc_cancel FROM procedure_refund WHERE rfc_slno = @p0", slno).Rows(0)(0))
             TestBill.Run("UPDATE settings SET fa_posted_date = current_date - 1 RETURNING 1")
+            TestBill.Run("UPDATE procedure_bill SET rpd_date = current_date - 2 WHERE rpc_slno = @p0 RETURNING 1", bill.RpcSlno)
             Browser.Press("btnDelete", "hidRefundSlno", slno.ToString(), "hidRfcCancel", "N")
             Assert.Contains("ShowError('Info','Refund Cancelled ')", Browser.Html)
         Finally
