@@ -141,7 +141,7 @@ Public Class Casualty_CAProcedureBillRefund
         Dim ObjRefundPro As CAProcedureRefundBLL = New CAProcedureRefundBLL
         Dim DtProcedurebill As DataTable = New DataTable
         Dim DtReq As DataTable = New DataTable
-        Dim DtmaxDiscbt As DataTable = New DataTable
+        Dim Dtdetails As DataTable = New DataTable
         Dim DTNonRefundable As DataTable = New DataTable
         Dim genfun As New GenFunction
         Dim objCAProceduresBLL As New CAProceduresBLL
@@ -227,25 +227,25 @@ Public Class Casualty_CAProcedureBillRefund
                 genfun.RunScript(Me, "dtp();", True)
             End If
             If Not DtReq.Rows.Count = 0 Then
-                DtmaxDiscbt.Columns.Add("Slno")
-                DtmaxDiscbt.Columns.Add("RPC_SLNO")
-                DtmaxDiscbt.Columns.Add("RPC_CNT")
-                DtmaxDiscbt.Columns.Add("PDC_DESC")
-                DtmaxDiscbt.Columns.Add("PD_CODE")
-                DtmaxDiscbt.Columns.Add("DOC_NAME")
-                DtmaxDiscbt.Columns.Add("DO_CODE")
-                DtmaxDiscbt.Columns.Add("RPN_DISPER")
-                DtmaxDiscbt.Columns.Add("RPN_NETAMT")
-                DtmaxDiscbt.Columns.Add("RPN_GROAMT")
-                DtmaxDiscbt.Columns.Add("RPN_DEDUCT")
-                DtmaxDiscbt.Columns.Add("RPN_COPAYMENT")
-                DtmaxDiscbt.Columns.Add("RPC_SCHEME")
-                DtmaxDiscbt.Columns.Add("Discount")
-                DtmaxDiscbt.Columns.Add("NetAmount")
-                DtmaxDiscbt.Columns.Add("RefundAmount")
-                DtmaxDiscbt.Columns.Add("rpn_refund")
+                Dtdetails.Columns.Add("Slno")
+                Dtdetails.Columns.Add("RPC_SLNO")
+                Dtdetails.Columns.Add("RPC_CNT")
+                Dtdetails.Columns.Add("PDC_DESC")
+                Dtdetails.Columns.Add("PD_CODE")
+                Dtdetails.Columns.Add("DOC_NAME")
+                Dtdetails.Columns.Add("DO_CODE")
+                Dtdetails.Columns.Add("RPN_DISPER")
+                Dtdetails.Columns.Add("RPN_NETAMT")
+                Dtdetails.Columns.Add("RPN_GROAMT")
+                Dtdetails.Columns.Add("RPN_DEDUCT")
+                Dtdetails.Columns.Add("RPN_COPAYMENT")
+                Dtdetails.Columns.Add("RPC_SCHEME")
+                Dtdetails.Columns.Add("Discount")
+                Dtdetails.Columns.Add("NetAmount")
+                Dtdetails.Columns.Add("RefundAmount")
+                Dtdetails.Columns.Add("rpn_refund")
                 For J As Integer = 0 To DtReq.Rows.Count - 1
-                    dr = DtmaxDiscbt.NewRow
+                    dr = Dtdetails.NewRow
                     slnoCount = slnoCount + J
                     dr("RPC_SLNO") = slnoCount
                     dr("RPC_SLNO") = DtReq.Rows(J)("RPC_SLNO")
@@ -264,9 +264,9 @@ Public Class Casualty_CAProcedureBillRefund
                     dr("NetAmount") = "00.00"
                     dr("RefundAmount") = "00.00"
                     dr("rpn_refund") = DtReq.Rows(J)("rpn_refund")
-                    DtmaxDiscbt.Rows.Add(dr)
+                    Dtdetails.Rows.Add(dr)
                 Next
-                Me.RptProcedReq.DataSource = DtmaxDiscbt
+                Me.RptProcedReq.DataSource = Dtdetails
 
                 Me.RptProcedReq.DataBind()
             Else
@@ -300,7 +300,7 @@ Public Class Casualty_CAProcedureBillRefund
             genfun.RunScript(Me, "ShowError('Error','Cannot modify'); ", True)
         End If
     End Sub
-    Protected Sub btShow_ServerClick(sender As Object, e As EventArgs) Handles btnShow.Click
+    Protected Sub btnShow_ServerClick(sender As Object, e As EventArgs) Handles btnShow.Click
         Show_RefundBills()
     End Sub
     Protected Sub btnLoad_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
@@ -329,14 +329,14 @@ Public Class Casualty_CAProcedureBillRefund
         End If
         Dim PostedDate As Date = objBilling.GetPostedDate()
         Dim IsFAParamOn As Boolean = objBilling.GetFAParamValue()
-        Dim DtPost As Date, DateAdmi As Date
+        Dim DtPost As Date, RefundDate As Date
         genfun.ConvertToDate(PostedDate, DtPost, "dd/MM/yyyy")
         dt_Refund = ObjProcRefund.CA_GetRefundBillMaster(Me.hidRefundSlno.Value)
         If IsFAParamOn = True Then
             If Not IsDBNull(dt_Refund.Rows(0)("RFD_DATE")) Then
-                Dim CuurDate As String = genfun.GetDateString(dt_Refund.Rows(0)("RFD_DATE"), "dd/MM/yyyy hh:mm:ss tt")
-                genfun.ConvertToDate(CuurDate, DateAdmi, "dd/MM/yyyy hh:mm:ss tt")
-                If DateAdmi.Date <= DtPost Then
+                Dim RefundDateText As String = genfun.GetDateString(dt_Refund.Rows(0)("RFD_DATE"), "dd/MM/yyyy hh:mm:ss tt")
+                genfun.ConvertToDate(RefundDateText, RefundDate, "dd/MM/yyyy hh:mm:ss tt")
+                If RefundDate.Date <= DtPost Then
                     genfun.RunScript(Me, "ShowError('Warning','Cannot Delete Bill ,Already Posted into FA');", False)
                     Exit Sub
                 End If
@@ -406,10 +406,10 @@ Public Class Casualty_CAProcedureBillRefund
 
             Dim c As Integer = 0
             Dim Refund_details As New List(Of CAProcedureRefundDetailsDto)
-            Dim DiscPercntValue As String
+            Dim AmountValue As String
             For i As Integer = 0 To Me.RptProcedReq.Items.Count - 1
-                DiscPercntValue = CType(RptProcedReq.Items(i).FindControl("txtAmount"), HtmlInputText).Value
-                If DiscPercntValue <> "00.00" Then
+                AmountValue = CType(RptProcedReq.Items(i).FindControl("txtAmount"), HtmlInputText).Value
+                If AmountValue <> "00.00" Then
                     For j As Integer = 0 To dtprobill.Rows.Count - 1
                         If CType(RptProcedReq.Items(i).FindControl("hidPdCode"), HtmlInputHidden).Value = dtprobill.Rows(j)("PD_CODE") And Me.hidRPCSlno.Value = dtprobill.Rows(j)("RPC_SLNO") Then
                             If CType(RptProcedReq.Items(i).FindControl("txtAmount"), HtmlInputText).Value > dtprobill.Rows(j)("RPN_NETAMT") Then
@@ -448,16 +448,16 @@ Public Class Casualty_CAProcedureBillRefund
                 If Me.HidCrLmtPntNo.Value <> "" AndAlso TotDiscount <> Nothing AndAlso Me.CreditLimtMsg.InnerHtml <> "" Then
 
                     Dim ObjNsPatSearch As New Cylaza.Mediware.CAS.SqlDataLayer.NSPatientSearchDAL
-                    Dim Msg1A As String
-                    Msg1A = ObjNsPatSearch.PatientWiseDiscCheck(Me.HidCrLmtPntNo.Value, TotDiscount, 0)
-                    If Msg1A = "-1" Then
+                    Dim DiscLimitMsg As String
+                    DiscLimitMsg = ObjNsPatSearch.PatientWiseDiscCheck(Me.HidCrLmtPntNo.Value, TotDiscount, 0)
+                    If DiscLimitMsg = "-1" Then
                         ObjGenFun.RunScript(Me, "ShowError('Warning', 'Discount Limit has Already Reached for the Patient');", True)
                         Exit Sub
-                    ElseIf Msg1A = "-2" Then
+                    ElseIf DiscLimitMsg = "-2" Then
                         ObjGenFun.RunScript(Me, "ShowError('Warning', 'Discount Limit Date is less than Current Date');", True)
                         Exit Sub
-                    ElseIf CDbl(Msg1A) <> 0 Then
-                        ObjGenFun.RunScript(Me, "ShowError('Warning', 'Given discount is not within the limit, Maximum Discount Limit is:" & Msg1A & "');", True)
+                    ElseIf CDbl(DiscLimitMsg) <> 0 Then
+                        ObjGenFun.RunScript(Me, "ShowError('Warning', 'Given discount is not within the limit, Maximum Discount Limit is:" & DiscLimitMsg & "');", True)
                         Exit Sub
                     Else
                         Msg = objRefund.SaveProcedureBillRefund(refundMaster, Refund_details, Me.HidCrLmtPntNo.Value)
