@@ -120,7 +120,6 @@ Public Class Casualty_CAProcedureBillRefund
         Billcode = ""
         Collbillprint = ""
         BillingDesc = ""
-        Dim City As String = ""
         Try
             Dtcollprint = ObjProcedures.GetCollPrint(Session("CACounterCode"))
             If Dtcollprint.Rows.Count > 0 Then
@@ -137,12 +136,9 @@ Public Class Casualty_CAProcedureBillRefund
     End Sub
     Private Sub LoadBillDetails()
         Dim ObjRefund As CAProcedureRefundBLL = New CAProcedureRefundBLL
-        Dim ObjProcedure As CAProceduresBLL = New CAProceduresBLL
-        Dim ObjRefundPro As CAProcedureRefundBLL = New CAProcedureRefundBLL
         Dim DtProcedurebill As DataTable = New DataTable
         Dim DtReq As DataTable = New DataTable
         Dim Dtdetails As DataTable = New DataTable
-        Dim DTNonRefundable As DataTable = New DataTable
         Dim genfun As New GenFunction
         Dim objCAProceduresBLL As New CAProceduresBLL
         Dim Billcode As String = ""
@@ -150,7 +146,6 @@ Public Class Casualty_CAProcedureBillRefund
         Dim DRefunddate As Date
         Dim dr As DataRow
         Dim slnoCount As Integer = 0
-        Dim BillSerial As String = ""
         Try
             DtProcedurebill = objCAProceduresBLL.GetCollPrint(Session("CACounterCode"))
             If DtProcedurebill.Rows.Count > 0 Then
@@ -313,7 +308,6 @@ Public Class Casualty_CAProcedureBillRefund
     End Sub
 
     Protected Sub btnDelete_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim objprocedure As New CAProceduresBLL
         Dim objBilling As New CAProcedureBillingBLL
         Dim genfun As New GenFunction
         Dim dt_Refund As New DataTable
@@ -356,7 +350,6 @@ Public Class Casualty_CAProcedureBillRefund
         Dim RefundNo As String = ""
         Dim RefundSlno As String = ""
         Dim FinYear As String = ""
-        Dim dt_CA_Refundslno As New DataTable
         Dim Msg As String = ""
         Dim DRefunddate As Date
         Dim TotDiscount As Double = 0
@@ -366,7 +359,6 @@ Public Class Casualty_CAProcedureBillRefund
 
         Dim objProBill As CAProcedureRefundBLL = New CAProcedureRefundBLL
         Dim dtprobill As New DataTable
-        Dim Msg1 As String = ""
         dtprobill = objProBill.CA_GetProcedureBillDetails(Me.hidRPCSlno.Value)
 
         '----- collection print & CA slno ------'
@@ -515,7 +507,6 @@ Public Class Casualty_CAProcedureBillRefund
         Try
             dtMAster = objRefund.CA_GetRefundBillMaster(Me.hidRefundSlno.Value)
             DtRefund = objRefund.CA_GetRefundBillDetails(Me.hidRefundSlno.Value)
-            Dim f As Integer = 0
             Dim slnoCount As Integer = 0
             If dtMAster.Rows.Count > 0 Then
                 Me.txtPatientno.Text = dtMAster.Rows(0)("PT_NO").ToString()
@@ -593,7 +584,6 @@ Public Class Casualty_CAProcedureBillRefund
     End Sub
     Private Sub RefundBill_Cancel()
         Dim objRefund As CAProcedureRefundBLL = New CAProcedureRefundBLL
-        Dim DtRefund As DataTable = New DataTable
         Dim genfun As New GenFunction
         Try
             If objRefund.CA_RefundBillCancel(Me.hidRefundSlno.Value, "") = True Then
